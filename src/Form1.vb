@@ -209,18 +209,19 @@ Public Class Form1
     End Sub
 
     Private Sub PicLeftAd_Click(sender As Object, e As EventArgs) Handles picLeftAd.Click
-        ' The link is handed to the shell, which opens it with its default handler.
-        System.Diagnostics.Process.Start(strGLOBAL_LeftAdLink)
+        ' The link is handed to xdg-open, which opens it with its default handler: Mono's shell
+        ' execute gives up on a link or a document even where it finds xdg-open.
+        System.Diagnostics.Process.Start("xdg-open", """" & strGLOBAL_LeftAdLink & """")
 
     End Sub
 
     Private Sub PicBottomAd_Click(sender As Object, e As EventArgs) Handles picBottomAd.Click
-        System.Diagnostics.Process.Start(strGLOBAL_BottomAdLink)
+        System.Diagnostics.Process.Start("xdg-open", """" & strGLOBAL_BottomAdLink & """")
 
     End Sub
 
     Private Sub PicRightAd_Click(sender As Object, e As EventArgs) Handles picRightAd.Click
-        System.Diagnostics.Process.Start(strGLOBAL_RightAdLink)
+        System.Diagnostics.Process.Start("xdg-open", """" & strGLOBAL_RightAdLink & """")
 
     End Sub
 
@@ -265,7 +266,7 @@ Public Class Form1
         If SaveFileDialog1.ShowDialog() <> System.Windows.Forms.DialogResult.Cancel Then
             WriteToFile(SaveFileDialog1.FileName, False, txtResult.Text.Trim, True)
 
-            System.Diagnostics.Process.Start(SaveFileDialog1.FileName)
+            System.Diagnostics.Process.Start("xdg-open", """" & SaveFileDialog1.FileName & """")
         End If
     End Sub
 End Class
