@@ -140,11 +140,15 @@ Public Class Form1
     End Sub
 
     Private Sub SaveSettings()
-
+        SaveSetting("Earnings Generator", "Settings", "TodaysDate", txtTodaysDate.Text)
+        SaveSetting("Earnings Generator", "Settings", "DomainName", txtDomainName.Text)
+        SaveSetting("Earnings Generator", "Settings", "EmailAddress", txtEmailAddress.Text)
     End Sub
 
     Private Sub RestoreSettings()
-
+        txtTodaysDate.Text = GetSetting("Earnings Generator", "Settings", "TodaysDate", "")
+        txtDomainName.Text = GetSetting("Earnings Generator", "Settings", "DomainName", "")
+        txtEmailAddress.Text = GetSetting("Earnings Generator", "Settings", "EmailAddress", "")
     End Sub
 
     Private Sub btnCalculate_Click(sender As Object, e As EventArgs) Handles btnGenerate.Click

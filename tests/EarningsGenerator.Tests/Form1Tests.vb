@@ -85,14 +85,16 @@ Public Class Form1Tests
         Return strLines
     End Function
 
-    ' Starts the program from strWorkingFolder, lets xdotool act on its windows, and returns its
-    ' exit code, or Nothing when it did not end.
-    Private Function RunProgram(strWorkingFolder As String, strXdotool As String) As Integer?
+    ' Starts the program from strWorkingFolder, lets xdotool act on its windows, one call after the
+    ' other, and returns its exit code, or Nothing when it did not end.
+    Private Function RunProgram(strWorkingFolder As String, ParamArray strXdotoolCalls As String()) As Integer?
         Dim strExe = Path.Combine(AppDomain.CurrentDomain.BaseDirectory, "EarningsGenerator.exe")
         Using prc = Process.Start(New ProcessStartInfo("mono", """" & strExe & """") With {.WorkingDirectory = strWorkingFolder, .UseShellExecute = False})
-            Using xdo = Process.Start("xdotool", strXdotool)
-                If Not xdo.WaitForExit(30000) Then xdo.Kill()
-            End Using
+            For Each strXdotool In strXdotoolCalls
+                Using xdo = Process.Start("xdotool", strXdotool)
+                    If Not xdo.WaitForExit(30000) Then xdo.Kill()
+                End Using
+            Next
             If prc.WaitForExit(30000) Then Return prc.ExitCode
             prc.Kill()
             Return Nothing
@@ -103,8 +105,10 @@ Public Class Form1Tests
     Public Sub Start_ShowsTitleAndBannersAndExtractsTheTemplate()
         Dim strTemplate = Path.Combine(Environment.GetFolderPath(Environment.SpecialFolder.CommonApplicationData), "Earnings Generator", "Earnings Generator Template.txt")
         If File.Exists(strTemplate) Then File.Delete(strTemplate)
-        ShowForm()
-        Assert.Equal("Earnings Generator", frm.Text)
+        Dim strResx = File.ReadAllText(Path.Combine(AppDomain.CurrentDomain.BaseDirectory, "resources.resx"))
+        File.WriteAllText(Path.Combine(strFolder, "resources.resx"), strResx.Replace("<value>Earnings Generator</value>", "<value>Title from txtName</value>"))
+        ShowForm(strFolder)
+        Assert.Equal("Title from txtName", frm.Text)
         For Each pic In {frm.picLeftAd, frm.picRightAd, frm.picBottomAd}
             Assert.True(pic.Visible)
             Assert.NotNull(pic.Image)
@@ -217,9 +221,16 @@ Public Class Form1Tests
     End Sub
 
     <Fact>
-    Public Sub FileExit_EndsTheProgram()
+    Public Sub FileExit_KeepsTheEntriesAndEndsTheProgram()
+        ' The entries are typed into the program, which saves them as File > Exit ends it; the next
+        ' Form1 puts them back.
+        Dim strDate = "15 December " & Date.Now.Ticks
         Assert.Equal(0, RunProgram(AppDomain.CurrentDomain.BaseDirectory,
-                                   "search --sync --onlyvisible --name ""^Earnings Generator$"" mousemove --window %1 15 10 click 1 sleep 1 key Down Return"))
+                                   "search --sync --onlyvisible --name ""^Earnings Generator$"" windowfocus --sync key Tab type """ & strDate & """",
+                                   "key Tab type example.org", "key Tab type owner@example.org",
+                                   "search --onlyvisible --name ""^Earnings Generator$"" mousemove --window %1 15 10 click 1 sleep 1 key Down Return"))
+        ShowForm()
+        Assert.Equal({strDate, "example.org", "owner@example.org"}, {frm.txtTodaysDate.Text, frm.txtDomainName.Text, frm.txtEmailAddress.Text})
     End Sub
 
     <Fact>
