@@ -13,8 +13,8 @@ Public Class Form1
 
     Private Sub Form1_Load(sender As Object, e As EventArgs) Handles MyBase.Load
 
-        ' CommonApplicationData is shared by all users of the machine.
-        strProgramDataFolder = Environment.GetFolderPath(Environment.SpecialFolder.CommonApplicationData) & "\Earnings Generator"
+        ' LocalApplicationData belongs to the user, so the template rewritten at each start is theirs.
+        strProgramDataFolder = Environment.GetFolderPath(Environment.SpecialFolder.LocalApplicationData) & "\Earnings Generator"
         If Directory.Exists(strProgramDataFolder) = False Then
             Directory.CreateDirectory(strProgramDataFolder)
         End If
@@ -29,10 +29,9 @@ Public Class Form1
 
         Dim rsxr As Resources.ResXResourceSet
 
-        ' A relative path, resolved against the current working directory rather than the program
-        ' folder.
-        If File.Exists("resources.resx") Then
-            rsxr = New Resources.ResXResourceSet("Resources.resx")
+        ' The settings file lies beside the program, whatever the working directory.
+        If File.Exists(Path.Combine(AppDomain.CurrentDomain.BaseDirectory, "resources.resx")) Then
+            rsxr = New Resources.ResXResourceSet(Path.Combine(AppDomain.CurrentDomain.BaseDirectory, "Resources.resx"))
             strName = rsxr.GetString("txtName")
             strCompanyName = rsxr.GetString("txtCompanyName")
             ' A missing flag key yields Nothing, which converts to False and hides that banner.

@@ -5,7 +5,7 @@ Imports Earnings_Generator
 
 <Assembly: CollectionBehavior(DisableTestParallelization:=True)>
 
-' Each test shows its own Form1 from a folder that holds a resources.resx, as the program starts.
+' Each test shows its own Form1, which reads the resources.resx beside the test's assemblies.
 ' Form1 is disposed, never closed: closing ends the process through KillApp, so the jobs that end
 ' the program run it as a child process, driven by xdotool.
 Public Class Form1Tests
@@ -13,6 +13,8 @@ Public Class Form1Tests
 
     Private ReadOnly strFolder As String = Path.Combine(Path.GetTempPath(), Path.GetRandomFileName())
     Private ReadOnly strOpenedLog As String = Path.Combine(strFolder, "opened.log")
+    Private ReadOnly strResxFile As String = Path.Combine(AppDomain.CurrentDomain.BaseDirectory, "resources.resx")
+    Private ReadOnly strResx As String = File.ReadAllText(strResxFile)
     Private frm As Form1
 
     Public Sub New()
@@ -32,10 +34,10 @@ Public Class Form1Tests
         ' The events let the disposed windows go, so that they hold nothing that a child process needs.
         If frm IsNot Nothing Then frm.Dispose() : Application.DoEvents()
         Directory.Delete(strFolder, True)
+        File.WriteAllText(strResxFile, strResx)
     End Sub
 
-    Private Sub ShowForm(Optional strWorkingFolder As String = Nothing)
-        Environment.CurrentDirectory = If(strWorkingFolder, AppDomain.CurrentDomain.BaseDirectory)
+    Private Sub ShowForm()
         frm = New Form1
         frm.Show()
         Application.DoEvents()
@@ -85,11 +87,11 @@ Public Class Form1Tests
         Return strLines
     End Function
 
-    ' Starts the program from strWorkingFolder, lets xdotool act on its windows, one call after the
-    ' other, and returns its exit code, or Nothing when it did not end.
-    Private Function RunProgram(strWorkingFolder As String, ParamArray strXdotoolCalls As String()) As Integer?
+    ' Starts the program, lets xdotool act on its windows, one call after the other, and returns
+    ' its exit code, or Nothing when it did not end.
+    Private Function RunProgram(ParamArray strXdotoolCalls As String()) As Integer?
         Dim strExe = Path.Combine(AppDomain.CurrentDomain.BaseDirectory, "EarningsGenerator.exe")
-        Using prc = Process.Start(New ProcessStartInfo("mono", """" & strExe & """") With {.WorkingDirectory = strWorkingFolder, .UseShellExecute = False})
+        Using prc = Process.Start(New ProcessStartInfo("mono", """" & strExe & """") With {.UseShellExecute = False})
             For Each strXdotool In strXdotoolCalls
                 Using xdo = Process.Start("xdotool", strXdotool)
                     If Not xdo.WaitForExit(30000) Then xdo.Kill()
@@ -103,11 +105,11 @@ Public Class Form1Tests
 
     <Fact>
     Public Sub Start_ShowsTitleAndBannersAndExtractsTheTemplate()
-        Dim strTemplate = Path.Combine(Environment.GetFolderPath(Environment.SpecialFolder.CommonApplicationData), "Earnings Generator", "Earnings Generator Template.txt")
-        If File.Exists(strTemplate) Then File.Delete(strTemplate)
-        Dim strResx = File.ReadAllText(Path.Combine(AppDomain.CurrentDomain.BaseDirectory, "resources.resx"))
-        File.WriteAllText(Path.Combine(strFolder, "resources.resx"), strResx.Replace("<value>Earnings Generator</value>", "<value>Title from txtName</value>"))
-        ShowForm(strFolder)
+        ' The template goes to the user's own data folder ($XDG_DATA_HOME), where no other user's copy
+        ' is in the way.
+        Dim strTemplate = Path.Combine(strFolder, "Earnings Generator", "Earnings Generator Template.txt")
+        File.WriteAllText(strResxFile, strResx.Replace("<value>Earnings Generator</value>", "<value>Title from txtName</value>"))
+        ShowForm()
         Assert.Equal("Title from txtName", frm.Text)
         For Each pic In {frm.picLeftAd, frm.picRightAd, frm.picBottomAd}
             Assert.True(pic.Visible)
@@ -118,7 +120,8 @@ Public Class Form1Tests
 
     <Fact>
     Public Sub Start_WithoutResx_SaysSoAndEnds()
-        Assert.Equal(0, RunProgram(strFolder, "search --sync --name ^Error$ windowfocus --sync key Return"))
+        File.Delete(strResxFile)
+        Assert.Equal(0, RunProgram("search --sync --name ^Error$ windowfocus --sync key Return"))
     End Sub
 
     <Theory>
@@ -131,12 +134,12 @@ Public Class Form1Tests
     <InlineData(True, True, False)>
     <InlineData(True, True, True)>
     Public Sub Banners_FollowTheirFlags_AndTheWindowFitsWhatIsShown(blnLeft As Boolean, blnRight As Boolean, blnBottom As Boolean)
-        Dim strResx = File.ReadAllText(Path.Combine(AppDomain.CurrentDomain.BaseDirectory, "resources.resx"))
+        Dim strFlags = strResx
         For Each flag In {("chkInsertLeftAd", blnLeft), ("chkInsertRightAd", blnRight), ("chkInsertBottomAd", blnBottom)}
-            strResx = Regex.Replace(strResx, "(name=""" & flag.Item1 & """[^>]*>\s*<value>)True", "${1}" & flag.Item2)
+            strFlags = Regex.Replace(strFlags, "(name=""" & flag.Item1 & """[^>]*>\s*<value>)True", "${1}" & flag.Item2)
         Next
-        File.WriteAllText(Path.Combine(strFolder, "resources.resx"), strResx)
-        ShowForm(strFolder)
+        File.WriteAllText(strResxFile, strFlags)
+        ShowForm()
 
         Assert.Equal({blnLeft, blnRight, blnBottom}, {frm.picLeftAd.Visible, frm.picRightAd.Visible, frm.picBottomAd.Visible})
         Dim shown = New Control() {frm.pnlMain, frm.picLeftAd, frm.picRightAd, frm.picBottomAd}.Where(Function(c) c.Visible).ToList()
@@ -225,8 +228,7 @@ Public Class Form1Tests
         ' The entries are typed into the program, which saves them as File > Exit ends it; the next
         ' Form1 puts them back.
         Dim strDate = "15 December " & Date.Now.Ticks
-        Assert.Equal(0, RunProgram(AppDomain.CurrentDomain.BaseDirectory,
-                                   "search --sync --onlyvisible --name ""^Earnings Generator$"" windowfocus --sync key Tab type """ & strDate & """",
+        Assert.Equal(0, RunProgram("search --sync --onlyvisible --name ""^Earnings Generator$"" windowfocus --sync key Tab type """ & strDate & """",
                                    "key Tab type example.org", "key Tab type owner@example.org",
                                    "search --onlyvisible --name ""^Earnings Generator$"" mousemove --window %1 15 10 click 1 sleep 1 key Down Return"))
         ShowForm()
