@@ -193,6 +193,9 @@ Public Class Form1
         Dim iPos As Integer
         Dim iCount As Integer
 
+        ' An empty search string would match at the same place forever.
+        If sSrchString = "" Then Return 0
+
         Do
             iPos = LCase(sInputStr).IndexOf(LCase(sSrchString), iPos)
             If iPos <> -1 Then

@@ -236,8 +236,11 @@ Public Class Form1Tests
     End Sub
 
     <Fact>
-    Public Sub GetStringOccurences_CountsWithoutCaseOrOverlap()
+    Public Sub GetStringOccurences_CountsWithoutCaseOrOverlap_AndEndsOnAnEmptySearch()
         frm = New Form1
         Assert.Equal(2, frm.GetStringOccurences("aAaa", "AA"))
+        Dim tskEmpty = Threading.Tasks.Task.Run(Function() frm.GetStringOccurences("aAaa", ""))
+        Assert.True(tskEmpty.Wait(5000), "An empty search string does not end")
+        Assert.Equal(0, tskEmpty.Result)
     End Sub
 End Class
