@@ -1,5 +1,3 @@
-Imports System.IO
-
 Module Module1
     ' Set by Form1_Load; the data folder that holds the extracted template.
     Public strProgramDataFolder As String

@@ -1,8 +1,3 @@
-Imports System.Diagnostics
-Imports System.Reflection
-Imports System.Text.RegularExpressions
-Imports Earnings_Generator
-
 <Assembly: CollectionBehavior(DisableTestParallelization:=True)>
 
 ' Each test shows its own Form1, which reads the resources.resx beside the test's assemblies.
