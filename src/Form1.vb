@@ -150,7 +150,7 @@ Public Class Form1
         txtEmailAddress.Text = GetSetting("Earnings Generator", "Settings", "EmailAddress", "")
     End Sub
 
-    Private Sub btnCalculate_Click(sender As Object, e As EventArgs) Handles btnGenerate.Click
+    Private Sub btnGenerate_Click(sender As Object, e As EventArgs) Handles btnGenerate.Click
 
         ' Whitespace-only input is refused, but the untrimmed text is what gets inserted.
         If txtTodaysDate.Text.Trim = "" Then
